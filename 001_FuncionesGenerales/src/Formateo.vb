@@ -160,7 +160,7 @@ Public Class Formateo
                         int_Digitos = Arreglo_Cadena_Principal(1).Length
                     End If
                     If bl_Decimal = True Then
-                        str_FormatoPrecio = "$ " & str_FormatoPrecio & "." + Arreglo_Cadena_Principal(1).Substring(1, int_Digitos)
+                        str_FormatoPrecio = "$ " & str_FormatoPrecio & "." + Arreglo_Cadena_Principal(1).Substring(0, int_Digitos)
                     Else
                         str_FormatoPrecio = "$ " & str_FormatoPrecio
                     End If

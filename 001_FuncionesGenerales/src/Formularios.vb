@@ -1,0 +1,2 @@
+Public Class Formularios
+End Class

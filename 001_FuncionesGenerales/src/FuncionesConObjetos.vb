@@ -1,0 +1,2 @@
+Public Class FuncionesConObjetos
+End Class

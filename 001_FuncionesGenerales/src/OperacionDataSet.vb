@@ -1,0 +1,2 @@
+Public Class OperacionDataSet
+End Class
