@@ -17,6 +17,11 @@ instalar() {
     fi
 }
 
+construir() {
+    dotnet build 001_FuncionesGenerales/tests
+    dotnet build 001_FuncionesGenerales/ejemplo
+}
+
 # fastcgi-mono-server4 on 127.0.0.1:9000 serving /SIA_NET (the stand-in services), nginx on 127.0.0.1:80 in front.
 iniciar_host() {
     mkdir -p "$RUN"
@@ -42,13 +47,14 @@ detener_host() {
 case "${1:-}" in
     test)
         instalar
-        dotnet build 001_FuncionesGenerales/tests
+        construir
         trap detener_host EXIT
         iniciar_host
         dotnet test --no-build 001_FuncionesGenerales/tests
         ;;
     start)
         instalar
+        construir
         trap detener_host EXIT
         iniciar_host
         echo "serving on http://localhost/ (Ctrl+C stops)"
