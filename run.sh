@@ -20,12 +20,15 @@ instalar() {
 construir() {
     dotnet build 001_FuncionesGenerales/tests
     dotnet build 001_FuncionesGenerales/ejemplo
+    dotnet build 002_PruebaCrystalWeb/src
+    dotnet build 002_PruebaCrystalWeb/tests
 }
 
-# fastcgi-mono-server4 on 127.0.0.1:9000 serving /SIA_NET (the stand-in services), nginx on 127.0.0.1:80 in front.
+# fastcgi-mono-server4 on 127.0.0.1:9000 serving /SIA_NET (the stand-in services) and /PruebaCrystalWeb
+# (the web app), nginx on 127.0.0.1:80 in front.
 iniciar_host() {
     mkdir -p "$RUN"
-    fastcgi-mono-server4 --applications="/SIA_NET:$PWD/stubs/SIA_NET" \
+    fastcgi-mono-server4 --applications="/SIA_NET:$PWD/stubs/SIA_NET,/PruebaCrystalWeb:$PWD/002_PruebaCrystalWeb/src" \
         --socket=tcp:127.0.0.1:9000 >"$RUN/fastcgi.log" 2>&1 &
     echo $! >"$RUN/fastcgi.pid"
     nginx -p "$RUN" -c "$PWD/host/nginx.conf"
@@ -51,6 +54,7 @@ case "${1:-}" in
         trap detener_host EXIT
         iniciar_host
         dotnet test --no-build 001_FuncionesGenerales/tests
+        dotnet test --no-build 002_PruebaCrystalWeb/tests
         ;;
     start)
         instalar

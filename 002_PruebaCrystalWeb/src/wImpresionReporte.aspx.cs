@@ -104,7 +104,9 @@ namespace PruebaCrystalWeb
 		private bool F_CargarDs()
 		{
 			// Buscar información para el listado
-			DataSet dsPrincipal1 = new DataSet();
+			DataSet dsPrincipal1 = new FuncionesGenerales.swTblCLASE_PERSONAS.swTblCLASE_PERSONAS().SWget_Clase_Personas(M_Variables.p_str_EsquemaProcedure,
+				Convert.ToString(Session["Esquema"]), Convert.ToString(Session["NoComp"]), Convert.ToString(Session["TipoObjetoUsuario"]),
+				Convert.ToString(Session["NumeroObjetoUsuario"]), Convert.ToString(Session["InstanciaObjetoUsuario"]));
 			bool retorno = false;
 
 			if (FG_Validacion.ExisteInfoEnDATASET(dsPrincipal1,0))
@@ -241,6 +243,11 @@ namespace PruebaCrystalWeb
 					MyReportDocument = (cr_General) S_CargarDv((System.Data.DataSet)Session[pDatasetPrincipal]);
 					S_DescargarArchivo(ddl_Formato.SelectedValue, "NombreArchivo", MyReportDocument);
 				}
+			}
+			catch (System.Threading.ThreadAbortException)
+			{
+				// Response.End ends the request: let it, so that nothing but the file is sent.
+				throw;
 			}
 			catch (Exception ex)
 			{
