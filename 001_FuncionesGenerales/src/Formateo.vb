@@ -155,7 +155,7 @@ Public Class Formateo
             If Arreglo_Cadena_Principal.Length = 2 Then
                 'Haciendo el proceso de valorar decimales que esperamos agregar
                 If Arreglo_Cadena_Principal(1).Length > 2 Then
-                    If Arreglo_Cadena_Principal(1).Length > int_Digitos Then
+                    If int_Digitos > Arreglo_Cadena_Principal(1).Length Then
                         'Esto para saber los digitos que necesitamos representar extraidos del numero original
                         int_Digitos = Arreglo_Cadena_Principal(1).Length
                     End If
@@ -243,7 +243,7 @@ Public Class Formateo
             str_Mes = Mid(str_Fecha, 4, 2)
             str_Ano = Mid(str_Fecha, 7, 4)
             Return str_Ano & str_Mes & str_Dia
-        ElseIf str_Fecha = "" Then
+        Else
             Return "Fecha Incorrecta"
         End If
     End Function
@@ -263,7 +263,7 @@ Public Class Formateo
         Cadena = str_Cadena.ToUpper()
         Cadena = Cadena.ToLower()
         Car = Mid$(Cadena, 1, 1)
-        Cadena = Car.ToUpper & Mid$(Cadena, 2, Len(Cadena) - 1)
+        Cadena = Car.ToUpper & Mid$(Cadena, 2)
 
         Y = 1
         Do
@@ -285,7 +285,7 @@ Public Class Formateo
         If str_Cadena.Length < int_Longitud_Requerida Then
             str_CadenaDeBlancos = ""
             int_Veces = int_Longitud_Requerida - str_Cadena.Length
-            For i = 1 To int_Veces - 1
+            For i = 1 To int_Veces
                 If str_Caracter = " " Then
                     If bl_IsHTML = True Then
                         str_CadenaDeBlancos = str_CadenaDeBlancos & "&nbsp;"
@@ -311,6 +311,8 @@ Public Class Formateo
         For Each c As Char In str_Cadena
             Try
                 str_Caracter1 = str_Cadena.Substring(int_Marcador, 1)
+                'Hay texto después del último salto de línea
+                int_Serie = 0
                 str_Caracter2 = str_Cadena.Substring(int_Marcador + 1, 1)
                 str_Caracter3 = str_Cadena.Substring(int_Marcador + 2, 1)
             Catch ex As ArgumentOutOfRangeException
@@ -354,19 +356,21 @@ Public Class Formateo
             End If
             int_Marcador = int_Marcador + 1
         Next
-        If int_Serie = 0 Then
+        If int_Serie = 0 And str_Cadena.Length > int_Marcador Then
             'Cuando la cadena no tenga salto de linea al final
             str_Caracter1 = str_Cadena.Substring(int_Marcador, 1)
-            str_Caracter2 = str_Cadena.Substring(int_Marcador + 1, 1)
             If str_Caracter1 = "@" Then
                 str_Final = str_Final & " "
             Else
                 str_Final = str_Final & str_Caracter1
             End If
-            If str_Caracter2 = "@" Then
-                str_Final = str_Final & " "
-            Else
-                str_Final = str_Final & str_Caracter2
+            If str_Cadena.Length > int_Marcador + 1 Then
+                str_Caracter2 = str_Cadena.Substring(int_Marcador + 1, 1)
+                If str_Caracter2 = "@" Then
+                    str_Final = str_Final & " "
+                Else
+                    str_Final = str_Final & str_Caracter2
+                End If
             End If
         End If
         Return str_Final

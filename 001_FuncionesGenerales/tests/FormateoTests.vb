@@ -42,7 +42,8 @@ Public Class FormateoTests
 
     <Fact>
     Public Sub FormatoPrecio_DecimalesYComas()
-        Assert.Equal("$ 1,234.567", F_Formato.FormatoPrecio("1234.567", True, 2))
+        Assert.Equal("$ 1,234.56", F_Formato.FormatoPrecio("1234.567", True, 2))
+        Assert.Equal("$ 1,234.567", F_Formato.FormatoPrecio("1234.567", True, 5))
         Assert.Equal("$ 1,234,567.00", F_Formato.FormatoPrecio("1234567", True, 2))
         Assert.Equal("$ 123,456.5", F_Formato.FormatoPrecio("123456,5", True, 2))
         Assert.Equal("$ 123,456", F_Formato.FormatoPrecio("123456.5", False, 2))
@@ -62,12 +63,13 @@ Public Class FormateoTests
     <Fact>
     Public Sub Cadena_a_FormatoTitulo_PrimeraLetraMayuscula()
         Assert.Equal("Hola Mundo Cruel", F_Formato.Cadena_a_FormatoTitulo("hOLA MUNDO cruel"))
+        Assert.Equal("", F_Formato.Cadena_a_FormatoTitulo(""))
     End Sub
 
     <Fact>
     Public Sub Rellena_Cadena_TextoYHTML()
-        Assert.Equal("ab**", F_Formato.Rellena_Cadena("ab", 5, False, "*"))
-        Assert.Equal("ab&nbsp;&nbsp;", F_Formato.Rellena_Cadena("ab", 5, True, " "))
+        Assert.Equal("ab***", F_Formato.Rellena_Cadena("ab", 5, False, "*"))
+        Assert.Equal("ab&nbsp;&nbsp;&nbsp;", F_Formato.Rellena_Cadena("ab", 5, True, " "))
         Assert.Equal("abcdef", F_Formato.Rellena_Cadena("abcdef", 5, False, "*"))
     End Sub
 
@@ -76,5 +78,13 @@ Public Class FormateoTests
         Assert.Equal("ab c<br>de", F_Formato.Formatea_FichaHistorica("ab@c" & vbLf & "de", True))
         Assert.Equal("ab cde", F_Formato.Formatea_FichaHistorica("ab@c" & vbLf & "de", False))
         Assert.Equal("ab@ ", F_Formato.Formatea_FichaHistorica("ab@@|", True))
+        Assert.Equal("ab@ cd", F_Formato.Formatea_FichaHistorica("ab@@|cd", True))
+    End Sub
+
+    <Fact>
+    Public Sub Formatea_FichaHistorica_UnoOCeroCaracteresAlFinal()
+        Assert.Equal("a", F_Formato.Formatea_FichaHistorica("a", True))
+        Assert.Equal("ab@ c", F_Formato.Formatea_FichaHistorica("ab@@|c", True))
+        Assert.True(String.IsNullOrEmpty(F_Formato.Formatea_FichaHistorica("", True)))
     End Sub
 End Class
