@@ -112,7 +112,6 @@ Public Class Formateo
             Dim str_FormatoPrecio As String
             Dim int_Pos_PrimeraComa As Integer
             Dim Arreglo_Cadena_Principal() As String
-            Dim mun As Double
             Dim Arreglo_Comas() As String
             int_Pos_PrimeraComa = str_Precio.IndexOf(",")
             'Reviso si existen puntos que representan los valores decimales y los separo
@@ -125,9 +124,8 @@ Public Class Formateo
             str_Precio = Arreglo_Cadena_Principal(0)
 
             int_NumOficialDigitos = str_Precio.Length
-            mun = int_NumOficialDigitos / 3
 
-            int_NumeroDeComas = Math.Floor(mun)
+            int_NumeroDeComas = Math.Floor(int_NumOficialDigitos / 3)
             ReDim Arreglo_Comas(int_NumeroDeComas)
             int_NumeroPictograma_al_inicio = int_NumOficialDigitos - (int_NumeroDeComas * 3)
             If int_NumeroDeComas > 0 Then
@@ -185,7 +183,7 @@ Public Class Formateo
         End Try
     End Function
     Public Function Cadena_to_Deletreo(ByVal str_Cadena As String) As String
-        Dim i As Double
+        Dim i As Integer
         Dim str_Convertida As String
         Dim str_aux As String
         Dim str_NumeroTexto As String
@@ -194,7 +192,7 @@ Public Class Formateo
 
         str_Convertida = ""
         For i = 1 To str_Cadena.Length
-            str_aux = Mid(str_Cadena, CInt(i), 1)
+            str_aux = Mid(str_Cadena, i, 1)
             If str_aux <> "-" Then
                 If i > 1 Then
                     str_Convertida = str_Convertida & "-"
@@ -319,7 +317,7 @@ Public Class Formateo
                 If int_Serie = 1 Or int_Serie = 2 Then
                     Exit For
                 Else
-                    int_Serie = Nothing
+                    int_Serie = 0
                     Exit For
                 End If
             End Try
