@@ -20,19 +20,19 @@ Public Class CargarDDL
         Return ElementoLLenar
     End Function
     Public Function CargarCombos_Personas(ByVal ElementoLLenar As DropDownList, ByVal Esquema As String, ByVal Num_Cia As String, ByVal TipoObjetoPersona As String, ByVal NumeroObjetoPersona As String, ByVal InstanciaObjetoPersona As String) As DropDownList
-        Dim E_swTblLideres As New swTblCLASE_PERSONAS.swTblCLASE_PERSONAS
-        Dim ds_LideresInfo As New DataSet
+        Dim E_swTblCLASE_PERSONAS As New swTblCLASE_PERSONAS.swTblCLASE_PERSONAS
+        Dim ds_PersonasInfo As New DataSet
         Dim V_Validaciones As New Validaciones
 
-        ds_LideresInfo = E_swTblLideres.SWget_Clase_Personas("ERPNET", Esquema, Num_Cia, TipoObjetoPersona, NumeroObjetoPersona, InstanciaObjetoPersona)
-        If V_Validaciones.ExisteInfoEnDATASET(ds_LideresInfo, 0) Then
+        ds_PersonasInfo = E_swTblCLASE_PERSONAS.SWget_Clase_Personas("ERPNET", Esquema, Num_Cia, TipoObjetoPersona, NumeroObjetoPersona, InstanciaObjetoPersona)
+        If V_Validaciones.ExisteInfoEnDATASET(ds_PersonasInfo, 0) Then
             Dim int_Contador As Integer
-            ds_LideresInfo.Tables(0).Columns.Add("NOMBRE_PERSONA", GetType(String))
-            For int_Contador = 0 To ds_LideresInfo.Tables(0).Rows.Count - 1
-                ds_LideresInfo.Tables(0).Rows(int_Contador)("NOMBRE_PERSONA") = Trim(ds_LideresInfo.Tables(0).Rows(int_Contador)("APELLIDO_PATERNO") + " " + ds_LideresInfo.Tables(0).Rows(int_Contador)("APELLIDO_MATERNO") + " " + ds_LideresInfo.Tables(0).Rows(int_Contador)("NOMBRE"))
+            ds_PersonasInfo.Tables(0).Columns.Add("NOMBRE_PERSONA", GetType(String))
+            For int_Contador = 0 To ds_PersonasInfo.Tables(0).Rows.Count - 1
+                ds_PersonasInfo.Tables(0).Rows(int_Contador)("NOMBRE_PERSONA") = Trim(ds_PersonasInfo.Tables(0).Rows(int_Contador)("APELLIDO_PATERNO") + " " + ds_PersonasInfo.Tables(0).Rows(int_Contador)("APELLIDO_MATERNO") + " " + ds_PersonasInfo.Tables(0).Rows(int_Contador)("NOMBRE"))
             Next
             With ElementoLLenar
-                .DataSource = ds_LideresInfo.Tables(0)
+                .DataSource = ds_PersonasInfo.Tables(0)
                 .DataTextField = "NOMBRE_PERSONA"
                 .DataValueField = "INSTANCIA_OBJETO_PERSONAS"
                 .DataBind()
