@@ -104,22 +104,22 @@ namespace PruebaCrystalWeb
 		private bool F_CargarDs()
 		{
 			// Buscar información para el listado
-			DataSet dsPrincipal1 = new FuncionesGenerales.swTblCLASE_PERSONAS.swTblCLASE_PERSONAS().SWget_Clase_Personas(M_Variables.p_str_EsquemaProcedure,
+			DataSet dsPrincipal = new FuncionesGenerales.swTblCLASE_PERSONAS.swTblCLASE_PERSONAS().SWget_Clase_Personas(M_Variables.p_str_EsquemaProcedure,
 				Convert.ToString(Session["Esquema"]), Convert.ToString(Session["NoComp"]), Convert.ToString(Session["TipoObjetoUsuario"]),
 				Convert.ToString(Session["NumeroObjetoUsuario"]), Convert.ToString(Session["InstanciaObjetoUsuario"]));
 			bool retorno = false;
 
-			if (FG_Validacion.ExisteInfoEnDATASET(dsPrincipal1,0))
+			if (FG_Validacion.ExisteInfoEnDATASET(dsPrincipal,0))
 			{
-				if (dsPrincipal1.Tables[0].Columns.Contains("DsCancelado"))
+				if (dsPrincipal.Tables[0].Columns.Contains("DsCancelado"))
 				{
-					if (System.Convert.ToString(dsPrincipal1.Tables[0].Rows[0]["DsCancelado"]) != "0")
+					if (System.Convert.ToString(dsPrincipal.Tables[0].Rows[0]["DsCancelado"]) != "0")
 					{
-						object vTipCancel = dsPrincipal1.Tables[0].Rows[0]["DsCancelado"];
+						object vTipCancel = dsPrincipal.Tables[0].Rows[0]["DsCancelado"];
 						if (vTipCancel.ToString() == "1")
 						{
 							//Todo bien. Continuar a la página principal.
-							Session[pDatasetPrincipal] = dsPrincipal1;
+							Session[pDatasetPrincipal] = dsPrincipal;
 							lbl_Mensaje.Text = "";
 							lbl_Mensaje.Visible = false;
 							retorno = true;
@@ -142,8 +142,8 @@ namespace PruebaCrystalWeb
 					else
 					{
 						//Usar mensaje de error para el Label.
-						if (dsPrincipal1.Tables[0].Rows[0].IsNull("DSDESCERROR") == false)
-							lbl_Mensaje.Text = dsPrincipal1.Tables[0].Rows[0]["DSDESCERROR"] + "  --  swListadoModelos.SWget_SPGLIN10_LISTADO_INVENTARIOS_MODELOS  -- ";
+						if (dsPrincipal.Tables[0].Rows[0].IsNull("DSDESCERROR") == false)
+							lbl_Mensaje.Text = dsPrincipal.Tables[0].Rows[0]["DSDESCERROR"] + "  --  swListadoModelos.SWget_SPGLIN10_LISTADO_INVENTARIOS_MODELOS  -- ";
 						else
 						{
 							lbl_Mensaje.Text = "No existe descripción de error";
@@ -200,13 +200,11 @@ namespace PruebaCrystalWeb
 		private void S_DescargarArchivo(string p_TipoArchivo, string p_NombreArchivo, Object p_cr_General)
 		{
 			//Ruta archivo
-			string dirPath = "c:\\" + p_NombreArchivo + "";
-			MemoryStream oStream = new MemoryStream();
-			
+			string dirPath = "c:\\" + p_NombreArchivo;
 			object[] param = new object[1];
 			param[0] = Int32.Parse(p_TipoArchivo);
 
-			oStream = (MemoryStream) p_cr_General.GetType().InvokeMember("ExportToStream", System.Reflection.BindingFlags.InvokeMethod, null, p_cr_General, param);
+			MemoryStream oStream = (MemoryStream) p_cr_General.GetType().InvokeMember("ExportToStream", System.Reflection.BindingFlags.InvokeMethod, null, p_cr_General, param);
 
 			Response.Clear(); 
 			Response.Buffer = true;
@@ -234,7 +232,7 @@ namespace PruebaCrystalWeb
 
 		private void btn_Desacargar_Click(object sender, System.EventArgs e)
 		{
-			cr_General MyReportDocument = new cr_General();
+			cr_General MyReportDocument;
 
 			try
 			{
